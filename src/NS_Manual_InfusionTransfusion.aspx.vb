@@ -776,10 +776,10 @@ Public Partial Class NS_InfusionTransfustion
                 objInfusionTransfusionDto.ITN_SLNO = e.CommandArgument.ToString()
                 hdnPageState.Value = GenFunction.enumPageState.E.ToString
                 dtInfusionHistory = objInfusionTransfusionBLL.GetInfusionTransfusionHistory(objInfusionTransfusionDto)
-                txt_StartTime.Value = dtInfusionHistory(0)("itd_Starttime")
-                txt_EndTime.Value = dtInfusionHistory(0)("itd_endtime")
-                txt_doc.Value = dtInfusionHistory(0)("DOC_NAME")
-                hdnDoCode.Value = dtInfusionHistory(0)("itc_Docode")
+                txt_StartTime.Value = dtInfusionHistory.Rows(0)("itd_Starttime")
+                txt_EndTime.Value = dtInfusionHistory.Rows(0)("itd_endtime")
+                txt_doc.Value = dtInfusionHistory.Rows(0)("DOC_NAME")
+                hdnDoCode.Value = dtInfusionHistory.Rows(0)("itc_Docode")
                 ' Take Dic Value in Hidden value
                 hdnDBCode.Value = objInfusionTransfusionDto.ITN_SLNO
 

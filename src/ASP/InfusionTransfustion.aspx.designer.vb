@@ -10,6 +10,7 @@ Namespace ASP
 <System.Runtime.CompilerServices.CompilerGlobalScope()>
 Public Class ns_infusiontransfustion_aspx
     Inherits Global.NS_InfusionTransfustion
+    Implements System.Web.SessionState.IRequiresSessionState
 
     Private Shared __initialized As Boolean
     Private Shared __stringResource As Object
@@ -136,7 +137,7 @@ Public Class ns_infusiontransfustion_aspx
         __w.Write("' + '&DoCode=' + '")
         __w.Write(HttpUtility.JavaScriptStringEncode(Request("DoCode")))
         __w.Write("' + '&AdmitDate=' + '")
-        __w.Write(HttpUtility.JavaScriptStringEncode(Request("DoCode")))
+        __w.Write(HttpUtility.JavaScriptStringEncode(Request("AdmitDate")))
         Me.WriteUTF8ResourceString(__w, 2443, 21416, True)
         __w.Write(MsgButton.ClientID)
         Me.WriteUTF8ResourceString(__w, 23859, 1522, True)

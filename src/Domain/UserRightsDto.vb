@@ -1,0 +1,6 @@
+Namespace Cylaza.Mediware.CAS.Domain
+
+    Public Class UserRightsDto
+    End Class
+
+End Namespace
