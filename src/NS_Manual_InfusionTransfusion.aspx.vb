@@ -474,7 +474,7 @@ Public Partial Class NS_InfusionTransfustion
             Case GenFunction.enumListOperation.AddRow.ToString
                 Me.ViewState("Added") = ""
                 With CType(rptr_InfusionTransfustionEntry.Controls(rptr_InfusionTransfustionEntry.Controls.Count - 1).Controls(0), Control)
-                    If CType(.FindControl("hdn_FooterItemCode"), HtmlInputHidden).Value.Length <> 0 And CType(.FindControl("txt_FooterItemDesc"), HtmlInputText).Value = "" Then
+                    If CType(.FindControl("hdn_FooterItemCode"), HtmlInputHidden).Value.Length = 0 And CType(.FindControl("txt_FooterItemDesc"), HtmlInputText).Value = "" Then
                         objGenFunc.RunScript(Me, "ShowError('Warning','Item cannot be blank');", False)
                         CType(.FindControl("txt_FooterItemDesc"), HtmlInputText).Focus()
                         objGenFunc.RunScript(Me, "ResetRepeaterItemEntry()", False)
@@ -675,6 +675,7 @@ Public Partial Class NS_InfusionTransfustion
                     CType(.FindControl("hdn_FooterItemOrder"), HtmlInputHidden).Value = ""
                     CType(.FindControl("hdn_FooterItemCancel"), HtmlInputHidden).Value = GenFunction.enumItemCancel.I.ToString
                     CType(.FindControl("hdn_FooterItemCode"), HtmlInputHidden).Value = ""
+                    CType(.FindControl("hdn_FooterVerify"), HtmlInputHidden).Value = ""
                     CType(.FindControl("txt_FooterItemDesc"), HtmlInputText).Value = ""
                     CType(.FindControl("txt_FooterQty"), HtmlInputText).Value = ""
                     CType(.FindControl("txt_FooterRemarks"), HtmlTextArea).Value = ""
