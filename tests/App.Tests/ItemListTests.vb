@@ -19,8 +19,10 @@ Public Class ItemListTests
             page.RowButton("#tblItemEntry", 0, "ListingimgDelete")
             Assert.Equal({"2|Dextrose 5% 500ml|750|||||"}, page.Rows("#tblItemEntry"))
 
-            page.EnterItem("ringer", "Ringer Lactate 500ml", "100", "later")
+            page.EnterItem("blood", "Packed Red Blood Cells 1 Unit", "1", "later")
+            Assert.True(page.Find("[id$=chk_FooterVarify]").Displayed)
             page.Click("[id$=ImagebtnClear]")
+            Assert.False(page.Find("[id$=chk_FooterVarify]").Displayed)
             Assert.Equal("", page.Value("[id$=txt_FooterItemDesc]"))
             Assert.Equal("", page.Value("[id$=hdn_FooterItemCode]"))
             Assert.Equal("", page.Value("[id$=txt_FooterQty]"))

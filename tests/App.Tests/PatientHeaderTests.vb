@@ -29,4 +29,15 @@ Public Class PatientHeaderTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub LoadsThePageAfreshForThePatientWhenAPostbackFails()
+        Using page As New PageSession()
+            page.Js("window.notReloaded = true; $('#__VIEWSTATE').val('broken');")
+            page.Find("[id$=ImagebtnAdd]").Click()
+            page.WaitUntil(Function() page.Js("return window.notReloaded;") Is Nothing)
+            Assert.Equal(PageSession.Site & PageSession.PagePath, page.Driver.Url)
+            Assert.Equal("01/12/2026 09:30:00 AM", page.Find("#divLbl_AdmitDate").Text)
+        End Using
+    End Sub
+
 End Class
