@@ -58,7 +58,7 @@ Public Partial Class NS_InfusionTransfustion
             End If
             strSex = strSex & "</span>"
 
-            divLbl_PatientName.InnerHtml = dtInPatient.Rows(0).Item("PatientName") & ",    " & strSex
+            divLbl_PatientName.InnerHtml = HttpUtility.HtmlEncode(dtInPatient.Rows(0).Item("PatientName")) & ",    " & strSex
 
             If IsDBNull(dtInPatient.Rows(0).Item("NursingStation")) = False Then
                 divLbl_NursingStation.InnerText = CType(dtInPatient.Rows(0).Item("NursingStation"), String)
@@ -248,6 +248,10 @@ Public Partial Class NS_InfusionTransfustion
             Return objInfusionTransfusionBLL.Insert_InTrans_Fusion(objInfusionTransfusionDto)
 
         Catch ex As Exception
+            Dim objException As New GenFunction
+            With objException
+                .AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            End With
             Return False
         End Try
 
@@ -315,6 +319,10 @@ Public Partial Class NS_InfusionTransfustion
 
             Return objInfusionTransfusionBLL.Update_InTrans_Fusion(objInfusionTransfusionDto)
         Catch ex As Exception
+            Dim objException As New GenFunction
+            With objException
+                .AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            End With
             Return False
         End Try
     End Function
@@ -323,7 +331,7 @@ Public Partial Class NS_InfusionTransfustion
 
         'Purpose : Inser An Collection of Authorized User to DT 
 
-        Dim dt As DataTable = CType(Session("dtUser"), DataTable)
+        Dim dt As DataTable = TryCast(Session("dtUser"), DataTable)
         If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then
             Dim dr As DataRow = Nothing
             Dim NewdtUsersROw As DataRow = Nothing
@@ -655,7 +663,11 @@ Public Partial Class NS_InfusionTransfustion
                         dr("Remark") = CType(.Items(i).FindControl("hdnRemark"), HtmlInputHidden).Value
                         dr("Verified") = CType(.Items(i).FindControl("hdnVerified"), HtmlInputHidden).Value
                         Session("dtUser") = ""
-                        dtUsers.Clear()
+                        If dr("ItemSlno") = e.CommandArgument.ToString Then
+                            For Each drUser As DataRow In dtUsers.Select("ItemCode='" & dr("ItemCode") & "'")
+                                dtUsers.Rows.Remove(drUser)
+                            Next
+                        End If
                         slnoItem = CType(dr("ItemSlno"), Integer)
                         dt.Rows.Add(dr)
                     Next
@@ -797,6 +809,7 @@ Public Partial Class NS_InfusionTransfustion
                 dtInfusionHistoryDetail.Columns("ITC_REMARKS").ColumnName = "Remark"
                 rptr_InfusionTransfustionEntry.DataSource = dtInfusionHistoryDetail
                 rptr_InfusionTransfustionEntry.DataBind()
+                Me.ViewState("Added") = "Y"
 
                 For Each dr As DataRow In dtInfusionHistoryDetail.Rows
                     If dr("Verified") = "True" Then

@@ -9,12 +9,12 @@ Public Class PageSession
 
     Public ReadOnly Driver As ChromeDriver
 
-    Public Sub New(Optional userCode As String = "N001")
+    Public Sub New(Optional userCode As String = "N001", Optional path As String = PagePath)
         Dim options As New ChromeOptions With {.BinaryLocation = "/usr/bin/chromium"}
         options.AddArguments("--headless", "--no-sandbox", "--disable-gpu", "--disable-background-networking", "--window-size=1366,900")
         options.SetLoggingPreference(LogType.Browser, LogLevel.All)
         Driver = New ChromeDriver(ChromeDriverService.CreateDefaultService("/usr/bin", "chromedriver"), options)
-        Driver.Navigate().GoToUrl(Site & "/SignIn.ashx?UserCode=" & userCode & "&ReturnUrl=" & Uri.EscapeDataString(PagePath))
+        Driver.Navigate().GoToUrl(Site & "/SignIn.ashx?UserCode=" & userCode & "&ReturnUrl=" & Uri.EscapeDataString(path))
         Js("Sys.WebForms.PageRequestManager.getInstance().add_endRequest(function () { window.postsDone = (window.postsDone || 0) + 1; });")
     End Sub
 

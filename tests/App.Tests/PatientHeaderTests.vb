@@ -30,6 +30,18 @@ Public Class PatientHeaderTests
     End Sub
 
     <Fact>
+    Public Sub ShowsANameWithAngleBracketsAsText()
+        Using conn As New Npgsql.NpgsqlConnection("Host=127.0.0.1;Database=hospital;Username=hospital;Password=hospital")
+            conn.Open()
+            Call New Npgsql.NpgsqlCommand("INSERT INTO patients VALUES ('P0002', 'Baby <Twin 1> of Meena', 'F', '2026-12-01') ON CONFLICT DO NOTHING;" &
+                " INSERT INTO admissions VALUES ('IP0002', 'P0002', 'D002', '2026-12-01 10:00:00', 'R101', 'B2') ON CONFLICT DO NOTHING", conn).ExecuteNonQuery()
+        End Using
+        Using page As New PageSession(path:="/NS/InfusionTransfustion.aspx?Pt_No=P0002&IpNo=IP0002&DoCode=D002&AdmitDate=01/12/2026")
+            Assert.StartsWith("Baby <Twin 1> of Meena, F/ ", page.Find("#divLbl_PatientName").Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub LoadsThePageAfreshForThePatientWhenAPostbackFails()
         Using page As New PageSession()
             page.Js("window.notReloaded = true; $('#__VIEWSTATE').val('broken');")

@@ -54,6 +54,16 @@ Public Class PreviousEntriesTests
             Assert.DoesNotContain(remarks, row)
             Assert.Empty(page.ScriptErrors())
         End Using
+
+        ' A change of the time alone, on a page opened afresh
+        Using page As New PageSession()
+            page.Find("#ViewButton").Click()
+            page.RowButton("#tblHistory", 0, "ListingimgEdit")
+            page.SetTime("#txt_EndTime", "16/12/2026 01:00:00 PM")
+            Assert.Equal("Data Updated", page.Click("#btSave"))
+            page.Find("#ViewButton").Click()
+            Assert.Contains("|16/12/2026 10:00:00 AM|16/12/2026 01:00:00 PM|", page.Rows("#tblHistory").First())
+        End Using
     End Sub
 
     <Fact>

@@ -22,6 +22,9 @@ Public Class VerificationTests
             Assert.Equal("", page.Click("[id$=ImagebtnAdd]"))
             Assert.Equal({"1|Packed Red Blood Cells 1 Unit|1|||||"}, page.Rows("#tblItemEntry"))
             Assert.True(page.Find("#tblItemEntry [id*=chkVarify]").Selected)
+            ' Removing another row keeps the verification
+            page.AddItem("salin", "Normal Saline 0.9% 500ml", "500")
+            page.RowButton("#tblItemEntry", 1, "ListingimgDelete")
 
             page.SetTime("#txt_StartTime", "16/12/2026 08:00:00 AM")
             page.SetTime("#txt_EndTime", "16/12/2026 09:00:00 AM")
