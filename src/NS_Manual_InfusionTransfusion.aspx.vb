@@ -663,11 +663,6 @@ Public Partial Class NS_InfusionTransfustion
                         dr("Remark") = CType(.Items(i).FindControl("hdnRemark"), HtmlInputHidden).Value
                         dr("Verified") = CType(.Items(i).FindControl("hdnVerified"), HtmlInputHidden).Value
                         Session("dtUser") = ""
-                        If dr("ItemSlno") = e.CommandArgument.ToString Then
-                            For Each drUser As DataRow In dtUsers.Select("ItemCode='" & dr("ItemCode") & "'")
-                                dtUsers.Rows.Remove(drUser)
-                            Next
-                        End If
                         slnoItem = CType(dr("ItemSlno"), Integer)
                         dt.Rows.Add(dr)
                     Next
@@ -675,6 +670,9 @@ Public Partial Class NS_InfusionTransfustion
 
                 dr = dt.Select("ItemSlno='" + e.CommandArgument.ToString & "'").FirstOrDefault
                 dr("ItemCancel") = GenFunction.enumItemCancel.C.ToString
+                For Each drUser As DataRow In dtUsers.Select("ItemCode='" & dr("ItemCode") & "'")
+                    dtUsers.Rows.Remove(drUser)
+                Next
                 dt.AcceptChanges()
                 rptr_InfusionTransfustionEntry.DataSource = dt
                 rptr_InfusionTransfustionEntry.DataBind()

@@ -5,6 +5,7 @@ Public Class PageSession
     Implements IDisposable
 
     Public Const Site As String = "http://127.0.0.1:8080"
+    Public Const Database As String = "Host=127.0.0.1;Database=hospital;Username=hospital;Password=hospital"
     Public Const PagePath As String = "/NS/InfusionTransfustion.aspx?Pt_No=P0001&IpNo=IP0001&DoCode=D001&AdmitDate=01/12/2026"
 
     Public ReadOnly Driver As ChromeDriver

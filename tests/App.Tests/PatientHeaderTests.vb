@@ -31,7 +31,7 @@ Public Class PatientHeaderTests
 
     <Fact>
     Public Sub ShowsANameWithAngleBracketsAsText()
-        Using conn As New Npgsql.NpgsqlConnection("Host=127.0.0.1;Database=hospital;Username=hospital;Password=hospital")
+        Using conn As New Npgsql.NpgsqlConnection(PageSession.Database)
             conn.Open()
             Call New Npgsql.NpgsqlCommand("INSERT INTO patients VALUES ('P0002', 'Baby <Twin 1> of Meena', 'F', '2026-12-01') ON CONFLICT DO NOTHING;" &
                 " INSERT INTO admissions VALUES ('IP0002', 'P0002', 'D002', '2026-12-01 10:00:00', 'R101', 'B2') ON CONFLICT DO NOTHING", conn).ExecuteNonQuery()

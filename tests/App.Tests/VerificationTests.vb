@@ -31,7 +31,7 @@ Public Class VerificationTests
             Assert.Equal("Data Saved", page.Click("#btSave"))
         End Using
 
-        Using conn As New Npgsql.NpgsqlConnection("Host=127.0.0.1;Database=hospital;Username=hospital;Password=hospital")
+        Using conn As New Npgsql.NpgsqlConnection(PageSession.Database)
             conn.Open()
             Dim cmd As New Npgsql.NpgsqlCommand("SELECT itc_doubleverified, itc_doubleverifyuscode, itd_doubleverifytime > now() - interval '5 minutes'" &
                 " FROM infusion_transfusion_items WHERE itn_slno = (SELECT max(itn_slno) FROM infusion_transfusion)", conn)
