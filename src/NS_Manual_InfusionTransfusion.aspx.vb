@@ -27,7 +27,7 @@ Public Partial Class NS_InfusionTransfustion
 
         'Purpose :   Load Patient Information to page
 
-        Dim objClientScript As GenFunction
+        Dim objGenFunc As GenFunction
         Dim dtInPatient As DataTable
         Dim objInPatientBLL As InPatientBLL
         Try
@@ -41,8 +41,8 @@ Public Partial Class NS_InfusionTransfustion
             hdnIpNo.Value = Request.QueryString("IpNo")
             hdnPtNo.Value = Request.QueryString("Pt_No").ToString()
             divLbl_IpNo.InnerText = Request.QueryString("IpNo").ToString()
-            objClientScript = New GenFunction
-            divLbl_AdmitDate.InnerText = objClientScript.GetDateString(CDate(dtInPatient.Rows(0).Item("AdmitDate")), "dd/MM/yyyy hh:mm:ss tt")
+            objGenFunc = New GenFunction
+            divLbl_AdmitDate.InnerText = objGenFunc.GetDateString(CDate(dtInPatient.Rows(0).Item("AdmitDate")), "dd/MM/yyyy hh:mm:ss tt")
 
             Dim strSex As String = "<span>"
 
@@ -78,8 +78,7 @@ Public Partial Class NS_InfusionTransfustion
             End If
 
             If IsDBNull(dtInPatient.Rows(0).Item("RMC_DESC")) = False Then
-                Dim RoomType As String = CType(dtInPatient.Rows(0).Item("RMC_DESC"), String)
-                Div_Room.InnerText = RoomType
+                Div_Room.InnerText = CType(dtInPatient.Rows(0).Item("RMC_DESC"), String)
             Else
                 Div_Room.InnerText = ""
             End If
@@ -121,7 +120,6 @@ Public Partial Class NS_InfusionTransfustion
         dt = New DataTable
         objInfusionTransfusionBLL = New InfusionTransfusionBLL
         objInfusionTransfusionDto = New InfusionTransfusionDto
-        Dim objClientScript As New GenFunction
         dt.Columns.Add("slno")
         dt.Columns.Add("ItemSlno")
         dt.Columns.Add("DbSerialNo")
@@ -150,8 +148,6 @@ Public Partial Class NS_InfusionTransfustion
         Try
 
             Dim dateDiff As System.TimeSpan
-            Dim checkTimeSpan As TimeSpan
-            Dim objGenFunc As New GenFunction
             Dim startdate, enddate As String
             startdate = txt_StartTime.Value
             enddate = txt_EndTime.Value
@@ -171,9 +167,8 @@ Public Partial Class NS_InfusionTransfustion
             objGenFxn.ConvertToDate(startdate, dtStartDateTime, "dd/MM/yyyy hh:mm:ss tt")
             objGenFxn.ConvertToDate(enddate, dtEndDateTime, "dd/MM/yyyy hh:mm:ss tt")
             dateDiff = dtEndDateTime - dtStartDateTime
-            TimeSpan.TryParse("00:00:00", checkTimeSpan)
 
-            If dateDiff < checkTimeSpan Then
+            If dateDiff < TimeSpan.Zero Then
                 objGenFxn.RunScript(Me, "ShowError('Warning','End Date Cannot be Less Than Start Date ');", False)
                 objGenFxn.RunScript(Me, "ResetRepeaterItemEntry()", False)
                 Return False
@@ -196,7 +191,7 @@ Public Partial Class NS_InfusionTransfustion
         End Try
     End Function
 
-    Private Function SaveDateFromPage() As Boolean
+    Private Function SaveDataFromPage() As Boolean
 
         'Purpose : Save Operation - According to Page state 
 
@@ -206,7 +201,7 @@ Public Partial Class NS_InfusionTransfustion
             Dim objInfusionTransfusionDto As InfusionTransfusionDto
             Dim objInfusionTransfusionBLL As InfusionTransfusionBLL
             Dim drArray() As Data.DataRow
-            Dim strDateTime As Date
+            Dim currentDateTime As Date
             objInfusionTransfusionDto = New InfusionTransfusionDto
             objInfusionTransfusionBLL = New InfusionTransfusionBLL
 
@@ -218,7 +213,7 @@ Public Partial Class NS_InfusionTransfustion
             objInfusionTransfusionDto.US_CODE = Session("UserCode").ToString()
 
             'For verification purpose only
-            objGenFunc.ConvertToDate(DateTime.Now.ToString("dd/MM/yyyy hh:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture), strDateTime, "dd/MM/yyyy hh:mm:ss tt")
+            objGenFunc.ConvertToDate(DateTime.Now.ToString("dd/MM/yyyy hh:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture), currentDateTime, "dd/MM/yyyy hh:mm:ss tt")
 
             With rptr_InfusionTransfustionEntry
                 For i As Integer = 0 To rptr_InfusionTransfustionEntry.Items.Count - 1
@@ -228,15 +223,15 @@ Public Partial Class NS_InfusionTransfustion
                         itemC.ITN_QTY = CType(.Items(i).FindControl("hdnQty"), HtmlInputHidden).Value
                         itemC.ITC_REMARKS = CType(.Items(i).FindControl("hdnRemark"), HtmlInputHidden).Value
 
-                        If (CType(.Items(i).FindControl("hdnVerified"), HtmlInputHidden)).Value = "True" Then
+                        If CType(.Items(i).FindControl("hdnVerified"), HtmlInputHidden).Value = "True" Then
                             itemC.ITC_DOUBLEVERIFIED = "Y"
                         End If
 
                         If dtUsers IsNot Nothing AndAlso dtUsers.Rows.Count > 0 Then
                             drArray = dtUsers.Select("ItemCode= '" + itemC.IT_NO + "'", "")
                             If Not (drArray Is Nothing) AndAlso drArray.Count > 0 Then
-                                itemC.ITC_DOUBLEVERIFYUSCODE = CType(drArray(0)("UserCode"), [String])
-                                itemC.ITD_DOUBLEVERIFYTIME = strDateTime
+                                itemC.ITC_DOUBLEVERIFYUSCODE = CType(drArray(0)("UserCode"), String)
+                                itemC.ITD_DOUBLEVERIFYTIME = currentDateTime
                             End If
                         End If
 
@@ -267,7 +262,7 @@ Public Partial Class NS_InfusionTransfustion
             Dim objInfusionTransfusionDto As InfusionTransfusionDto
             Dim objInfusionTransfusionBLL As InfusionTransfusionBLL
             Dim drArray() As Data.DataRow
-            Dim strDateTime As Date
+            Dim currentDateTime As Date
             objInfusionTransfusionDto = New InfusionTransfusionDto
             objInfusionTransfusionBLL = New InfusionTransfusionBLL
 
@@ -281,7 +276,7 @@ Public Partial Class NS_InfusionTransfustion
             objInfusionTransfusionDto.ITN_SLNO = hdnDBCode.Value
 
             'For verification purpose only
-            objGenFunc.ConvertToDate(DateTime.Now.ToString("dd/MM/yyyy hh:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture), strDateTime, "dd/MM/yyyy hh:mm:ss tt")
+            objGenFunc.ConvertToDate(DateTime.Now.ToString("dd/MM/yyyy hh:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture), currentDateTime, "dd/MM/yyyy hh:mm:ss tt")
             With rptr_InfusionTransfustionEntry
                 For i As Integer = 0 To rptr_InfusionTransfustionEntry.Items.Count - 1
                     If Not (CType(.Items(i).FindControl("hdnItemCancel"), HtmlInputHidden).Value = GenFunction.enumItemCancel.C.ToString And CType(.Items(i).FindControl("hdnItemOrder"), HtmlInputHidden).Value.Length <= 0) Then
@@ -292,9 +287,9 @@ Public Partial Class NS_InfusionTransfustion
                         itemC.ITC_REMARKS = CType(.Items(i).FindControl("hdnRemark"), HtmlInputHidden).Value
                         itemC.ITN_ORDER = CType(.Items(i).FindControl("hdnItemOrder"), HtmlInputHidden).Value
                         itemC.ITN_CANCEL = CType(.Items(i).FindControl("hdnItemCancel"), HtmlInputHidden).Value
-                        itemC.EDT_DATE = strDateTime
+                        itemC.EDT_DATE = currentDateTime
 
-                        If (CType(.Items(i).FindControl("hdnVerified"), HtmlInputHidden)).Value = "True" Then
+                        If CType(.Items(i).FindControl("hdnVerified"), HtmlInputHidden).Value = "True" Then
                             itemC.ITC_DOUBLEVERIFIED = "Y"
                         Else
                             itemC.ITC_DOUBLEVERIFIED = "N"
@@ -303,8 +298,8 @@ Public Partial Class NS_InfusionTransfustion
                         If dtUsers IsNot Nothing AndAlso dtUsers.Rows.Count > 0 Then
                             drArray = dtUsers.Select("ItemCode= '" + itemC.IT_NO + "'", "")
                             If Not (drArray Is Nothing) AndAlso drArray.Count > 0 Then
-                                itemC.ITC_DOUBLEVERIFYUSCODE = CType(drArray(0)("UserCode"), [String])
-                                itemC.ITD_DOUBLEVERIFYTIME = strDateTime
+                                itemC.ITC_DOUBLEVERIFYUSCODE = CType(drArray(0)("UserCode"), String)
+                                itemC.ITD_DOUBLEVERIFYTIME = currentDateTime
                             Else
                                 itemC.ITC_DOUBLEVERIFYUSCODE = Nothing
                                 itemC.ITD_DOUBLEVERIFYTIME = Nothing
@@ -327,14 +322,14 @@ Public Partial Class NS_InfusionTransfustion
         End Try
     End Function
 
-    Private Sub InserUsers()
+    Private Sub InsertUsers()
 
-        'Purpose : Inser An Collection of Authorized User to DT 
+        'Purpose : Insert An Collection of Authorized User to DT 
 
         Dim dt As DataTable = TryCast(Session("dtUser"), DataTable)
         If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then
             Dim dr As DataRow = Nothing
-            Dim NewdtUsersROw As DataRow = Nothing
+            Dim NewdtUsersRow As DataRow = Nothing
             Dim drArray() As Data.DataRow
             drArray = dtUsers.Select("ItemCode='" & dt.Rows(0).Item("ItemCode") & "'")
             If Not (drArray Is Nothing) AndAlso drArray.Count > 0 Then
@@ -344,10 +339,10 @@ Public Partial Class NS_InfusionTransfustion
             End If
 
             For Each dr In dt.Rows
-                NewdtUsersROw = dtUsers.NewRow
-                NewdtUsersROw.Item("ItemCode") = dr.Item("ItemCode")
-                NewdtUsersROw.Item("UserCode") = dr.Item("UserCode")
-                dtUsers.Rows.Add(NewdtUsersROw)
+                NewdtUsersRow = dtUsers.NewRow
+                NewdtUsersRow.Item("ItemCode") = dr.Item("ItemCode")
+                NewdtUsersRow.Item("UserCode") = dr.Item("UserCode")
+                dtUsers.Rows.Add(NewdtUsersRow)
             Next
             dtUsers.AcceptChanges()
         End If
@@ -402,15 +397,13 @@ Public Partial Class NS_InfusionTransfustion
         Dim objGenFunc As New GenFunction
         Dim objHospitalSettingsDto As HospitalSettingsDto
         Dim objSettingsBLL As SettingsBLL
-        Dim nursesBackDateEditInHours As Integer
-        Dim admitDate, minStartDate As Date
+        Dim admitDate As Date
 
         If Not IsPostBack Then
 
             objHospitalSettingsDto = New HospitalSettingsDto
             objSettingsBLL = New SettingsBLL
             objHospitalSettingsDto = objSettingsBLL.GetHospitalSettings()
-            nursesBackDateEditInHours = objHospitalSettingsDto.NursesBackDateEditInHours
 
             ' Set Patient, Doctor, Admit Date, Bed type details
             LoadInPatientInfo()
@@ -428,8 +421,6 @@ Public Partial Class NS_InfusionTransfustion
                 dtUsers.Columns.Add("UserCode")
             End If
 
-            Dim id As String = Request("id")
-
             objGenFunc.ConvertToDate(Request("AdmitDate"), admitDate, "dd/MM/yyyy")
 
             Dim objInPatientBLL As InPatientBLL
@@ -444,10 +435,10 @@ Public Partial Class NS_InfusionTransfustion
             objGenFunc.ConvertToDate(admissionDate, admitDate, "dd/MM/yyyy hh:mm:ss tt")
             objGenFunc.ConvertToDate(DateTime.Now.ToString("dd/MM/yyyy hh:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture), StartDateTime, "dd/MM/yyyy hh:mm:ss tt")
 
-            Dim diffSTartDate As Double
-            diffSTartDate = StartDateTime.Subtract(admitDate).TotalHours
+            Dim diffStartDate As Double
+            diffStartDate = StartDateTime.Subtract(admitDate).TotalHours
 
-            If diffSTartDate < objHospitalSettingsDto.NursesBackDateEditInHours Then
+            If diffStartDate < objHospitalSettingsDto.NursesBackDateEditInHours Then
                 hidMinStartDate.Value = admitDate.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture)
             Else
                 StartDateTime = StartDateTime.AddHours(-objHospitalSettingsDto.NursesBackDateEditInHours + 1)
@@ -481,7 +472,7 @@ Public Partial Class NS_InfusionTransfustion
         Select Case e.CommandName
             Case GenFunction.enumListOperation.AddRow.ToString
                 Me.ViewState("Added") = ""
-                With CType(rptr_InfusionTransfustionEntry.Controls(rptr_InfusionTransfustionEntry.Controls.Count - 1).Controls(0), Control)
+                With rptr_InfusionTransfustionEntry.Controls(rptr_InfusionTransfustionEntry.Controls.Count - 1).Controls(0)
                     If CType(.FindControl("hdn_FooterItemCode"), HtmlInputHidden).Value.Length = 0 And CType(.FindControl("txt_FooterItemDesc"), HtmlInputText).Value = "" Then
                         objGenFunc.RunScript(Me, "ShowError('Warning','Item cannot be blank');", False)
                         CType(.FindControl("txt_FooterItemDesc"), HtmlInputText).Focus()
@@ -557,7 +548,7 @@ Public Partial Class NS_InfusionTransfustion
                     Next
                 End With
 
-                With CType(rptr_InfusionTransfustionEntry.Controls(rptr_InfusionTransfustionEntry.Controls.Count - 1).Controls(0), Control)
+                With rptr_InfusionTransfustionEntry.Controls(rptr_InfusionTransfustionEntry.Controls.Count - 1).Controls(0)
                     If dt.Select("ItemSlno='" + CType(.FindControl("hdn_FooterItemSlno"), HtmlInputHidden).Value + "'").Count <> 0 Then
                         dr = dt.Select("ItemSlno='" + CType(.FindControl("hdn_FooterItemSlno"), HtmlInputHidden).Value + "'").FirstOrDefault
                     ElseIf dt.Select("ItemCode='" + CType(.FindControl("hdn_FooterItemCode"), HtmlInputHidden).Value + "' and ItemCancel <> 'C'").Count = 0 Then
@@ -605,7 +596,7 @@ Public Partial Class NS_InfusionTransfustion
                     dt.Clear() ' Clear the DataTable Value
                     For i As Integer = 0 To rptr_InfusionTransfustionEntry.Items.Count - 1
                         If e.CommandArgument = CType(.Items(i).FindControl("hdnItemId"), HtmlInputHidden).Value Then
-                            With CType(rptr_InfusionTransfustionEntry.Controls(rptr_InfusionTransfustionEntry.Controls.Count - 1).Controls(0), Control)
+                            With rptr_InfusionTransfustionEntry.Controls(rptr_InfusionTransfustionEntry.Controls.Count - 1).Controls(0)
                                 CType(.FindControl("hdn_FooterItemSlno"), HtmlInputHidden).Value = CType(rptr_InfusionTransfustionEntry.Items(i).FindControl("hdnItemId"), HtmlInputHidden).Value
                                 CType(.FindControl("hdn_FooterDbSerialNo"), HtmlInputHidden).Value = CType(rptr_InfusionTransfustionEntry.Items(i).FindControl("hdnDBSerialNo"), HtmlInputHidden).Value
                                 CType(.FindControl("hdn_FooterItemOrder"), HtmlInputHidden).Value = CType(rptr_InfusionTransfustionEntry.Items(i).FindControl("hdnItemOrder"), HtmlInputHidden).Value
@@ -679,7 +670,7 @@ Public Partial Class NS_InfusionTransfustion
                 rptr_InfusionTransfustionEntry.Controls(rptr_InfusionTransfustionEntry.Controls.Count - 1).Controls(0).FindControl("txt_FooterItemDesc").Focus()
 
             Case GenFunction.enumListOperation.ClearTxt.ToString
-                With CType(rptr_InfusionTransfustionEntry.Controls(rptr_InfusionTransfustionEntry.Controls.Count - 1).Controls(0), Control)
+                With rptr_InfusionTransfustionEntry.Controls(rptr_InfusionTransfustionEntry.Controls.Count - 1).Controls(0)
                     CType(.FindControl("hdn_FooterItemSlno"), HtmlInputHidden).Value = ""
                     CType(.FindControl("hdn_FooterDbSerialNo"), HtmlInputHidden).Value = GenFunction.enumDefaultValue.NIL.ToString
                     CType(.FindControl("hdn_FooterItemOrder"), HtmlInputHidden).Value = ""
@@ -718,7 +709,7 @@ Public Partial Class NS_InfusionTransfustion
         Dim rptrCmdArgs As RepeaterCommandEventArgs
 
 
-        With CType(rptr_InfusionTransfustionEntry.Controls(rptr_InfusionTransfustionEntry.Controls.Count - 1).Controls(0), Control)
+        With rptr_InfusionTransfustionEntry.Controls(rptr_InfusionTransfustionEntry.Controls.Count - 1).Controls(0)
             If CType(.FindControl("hdn_FooterItemCode"), HtmlInputHidden).Value <> "" Then
                 btnAdd = CType(.FindControl("ImagebtnAdd"), ImageButton)
                 commandArgs = New CommandEventArgs(btnAdd.CommandName, btnAdd.CommandArgument)
@@ -736,7 +727,7 @@ Public Partial Class NS_InfusionTransfustion
             If Me.ViewState("Added") = "Y" Then
                 btSave.Enabled = True
                 If hdnPageState.Value = GenFunction.enumPageState.I.ToString Then
-                    If SaveDateFromPage() Then
+                    If SaveDataFromPage() Then
                         objGenFxn.RunScript(Me, "$('#btSave').attr('disabled','disabled');", False)
                         objGenFxn.RunScript(Me, "ShowError('Info','Data Saved');", False)
                         objGenFxn.RunScript(Me, "$('#btSave').removeAttr('disabled','disabled');", False)
@@ -782,8 +773,6 @@ Public Partial Class NS_InfusionTransfustion
         Dim dtInfusionHistoryDetail As New DataTable
         Select Case e.CommandName
             Case GenFunction.enumListOperation.EditRow.ToString
-                Dim objGenFxn As New GenFunction
-
                 objInfusionTransfusionDto.ITN_SLNO = e.CommandArgument.ToString()
                 hdnPageState.Value = GenFunction.enumPageState.E.ToString
                 dtInfusionHistory = objInfusionTransfusionBLL.GetInfusionTransfusionHistory(objInfusionTransfusionDto)
@@ -821,7 +810,7 @@ Public Partial Class NS_InfusionTransfustion
                             dtTempUser.Rows.Add(newRow)
                             dtTempUser.AcceptChanges()
                             Session("dtUser") = dtTempUser
-                            InserUsers()
+                            InsertUsers()
                         End If
                     End If
                 Next
@@ -848,7 +837,7 @@ Public Partial Class NS_InfusionTransfustion
         Dim objGenFxn As New GenFunction
         Dim objUserProfileDto As New UserProfileDto
         Dim objUserProfileBLL As New UserProfileBLL
-        Dim objUserRightsDto As New UserRightsDto, Usercode As String
+        Dim Usercode As String
         Usercode = CType(Session("UserCode"), String)
 
         Try
@@ -871,7 +860,7 @@ Public Partial Class NS_InfusionTransfustion
 
                     End If
 
-                    With CType(rptr_InfusionTransfustionEntry.Controls(rptr_InfusionTransfustionEntry.Controls.Count - 1).Controls(0), Control)
+                    With rptr_InfusionTransfustionEntry.Controls(rptr_InfusionTransfustionEntry.Controls.Count - 1).Controls(0)
                         If CType(.FindControl("hdn_FooterItemCode"), HtmlInputHidden).Value.Length > 0 Then
 
                             Dim dt As DataTable = New DataTable()
@@ -892,7 +881,7 @@ Public Partial Class NS_InfusionTransfustion
 
                     End With
 
-                    InserUsers()
+                    InsertUsers()
                     objGenFxn.RunScript(Me, " $('#rptr_InfusionTransfustionEntry_chk_FooterVarify').show();", False)
 
                     objGenFxn.RunScript(Me, "ShowError('Info','User is Authentic, Double verification Completed');", False)
@@ -929,7 +918,7 @@ Public Partial Class NS_InfusionTransfustion
 
 
     Protected Sub btnClearBack_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnClearBack.Click
-        hdnPageState.Value = "I"
+        hdnPageState.Value = GenFunction.enumPageState.I.ToString
         InitializeRepeater()
 
     End Sub

@@ -1,6 +1,0 @@
-Namespace Cylaza.Mediware.CAS.Domain
-
-    Public Class UserRightsDto
-    End Class
-
-End Namespace
