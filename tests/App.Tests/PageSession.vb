@@ -90,15 +90,18 @@ Public Class PageSession
         Return Driver.FindElements(By.CssSelector(".ui-dialog-buttonpane button")).First(Function(b) b.Displayed AndAlso b.Text = text)
     End Function
 
+    ' The visible rows of a list that hold an entry, with its edit button
+    Private Function ListRows(table As String) As IEnumerable(Of IWebElement)
+        Return Driver.FindElements(By.CssSelector(table & " tbody tr")).Where(Function(r) r.Displayed AndAlso r.FindElements(By.CssSelector("[id*=imgEdit]")).Count > 0)
+    End Function
+
     ' The visible rows of a list as text, cells joined by |
     Public Function Rows(table As String) As List(Of String)
-        Return Driver.FindElements(By.CssSelector(table & " tbody tr")).Where(Function(r) r.Displayed AndAlso r.FindElements(By.CssSelector("[id*=imgEdit]")).Count > 0) _
-            .Select(Function(r) String.Join("|", r.FindElements(By.TagName("td")).Select(Function(c) c.Text.Trim()))).ToList()
+        Return ListRows(table).Select(Function(r) String.Join("|", r.FindElements(By.TagName("td")).Select(Function(c) c.Text.Trim()))).ToList()
     End Function
 
     Public Function RowButton(table As String, index As Integer, button As String) As String
-        Return Post(Sub() Driver.FindElements(By.CssSelector(table & " tbody tr")).Where(Function(r) r.Displayed AndAlso r.FindElements(By.CssSelector("[id*=imgEdit]")).Count > 0) _
-                        .ElementAt(index).FindElement(By.CssSelector("[id*=" & button & "]")).Click())
+        Return Post(Sub() ListRows(table).ElementAt(index).FindElement(By.CssSelector("[id*=" & button & "]")).Click())
     End Function
 
     Public Function ScriptErrors() As List(Of String)
